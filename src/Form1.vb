@@ -1,0 +1,413 @@
+Public Class Form1
+    Public TwoThread As System.Threading.Thread
+    Dim count As Boolean '布林值，判斷時間
+    Dim sel As Boolean '判斷模式
+    Dim done As Boolean '判斷模式
+    Dim b As Boolean '判斷模式
+    ''' <summary>
+    ''' MC 1 means the player is black and the computer white; MC 0 is the reverse. CM holds the
+    ''' opposite value.
+    ''' </summary>
+    Dim MC As Byte, CM As Byte '判斷電腦與玩家顏色
+    ''' <summary>
+    ''' Z1 is 0 for empty, 1 for black, 2 for white and 3 once filled by complete. X1 and Y1 are the
+    ''' pixel corner for the stone image.
+    ''' </summary>
+    Structure POINTAPI
+        Public Y1 As Short
+        Public X1 As Short
+        Public Z1 As Byte
+    End Structure
+    Structure estimate
+        Public sorce1 As Short
+        Public sorce2 As Short
+    End Structure
+    Structure record
+        Public col As Integer
+        Public row As Integer
+        Public px As Byte
+        Public py As Byte
+    End Structure
+    ''' <summary>
+    ''' i is still 0 here, so pos starts with the single slot 0.
+    ''' </summary>
+    Dim pos(i) As record
+    Dim arr(14, 14) As POINTAPI
+    Dim black As New Bitmap("Black.bmp")
+    Dim white As New Bitmap("White.bmp")
+    Dim g As Graphics '宣告全域
+    Dim i As Byte
+    Dim cc As SByte
+
+    Public Sub New()
+        InitializeComponent()
+        AddHandler 悔棋ToolStripMenuItem.Click, AddressOf 悔棋ToolStripMenuItem_Click
+    End Sub
+
+    Private Sub PP(ByVal col As Integer, ByVal row As Integer) '棋盤, 玩家
+        Dim px As Byte, py As Byte
+        ' Lines sit 31 px apart, starting 19 px in. For example, X 75 gives 56, so px is 1 with 25
+        ' left over. Since 25 > 21, it snaps to px 2 with 0 left. A remainder of 11 to 21 lies
+        ' between lines, and the click is ignored.
+        col = col - 19
+        row = row - 19
+        While col >= 31
+            col = col - 31
+            py += 1
+        End While
+        While row >= 31
+            row = row - 31
+            px += 1
+        End While
+        If col > 21 Then '判斷是否為擺棋區
+            py = py + 1 '若是該區則自身
+            col = 0
+        End If
+        If row > 21 Then
+            px = px + 1
+            row = 0
+        End If
+        If py > 14 Or px > 14 Then '判斷是否超過邊緣
+        ElseIf py < 0 Or px < 0 Then
+        ElseIf arr(px, py).Z1 <> 0 Then
+        Else
+            ' A click up to 10 px before the first line leaves a negative remainder with index 0,
+            ' which Math.Abs still accepts.
+            If Math.Abs(col) <= 10 And Math.Abs(row) <= 10 Then '如果誤差小於10
+                If Not count Then '是否計時
+                    arr(px, py).Z1 = 1
+                    pos(i).px = px
+                    pos(i).py = py
+                Else
+                    arr(px, py).Z1 = 2
+                    pos(i).px = px
+                    pos(i).py = py
+                End If
+                ' Adding 1 flips the Boolean: False (0) becomes True, and True (-1) becomes 0,
+                ' which is False. So stones alternate black (1) and white (2).
+                count = count + 1 '直接用布林值判斷時間，大大節省記憶體
+                i += 1
+                judge()
+                ' Grows pos so slot i exists before the next click writes col and row into it.
+                ReDim Preserve pos(i)
+            End If
+            If Not done Then
+                ' This runs only in computer mode and not while paused. With MC 1 (player black),
+                ' the computer moves when count is True, which is white's turn. With MC 0, it
+                ' moves on black's turn. This also runs after a click that placed no stone.
+                If Not sel And CBool(MC) = count Then
+                    PM()
+                End If
+            End If
+        End If
+    End Sub
+
+    Public Function rule1(ByVal carry As SByte, ByVal lin As SByte, ByVal fap As SByte, ByVal x As SByte, ByVal blo3 As Boolean, ByVal blo4 As Boolean, ByVal bli As Boolean, ByVal mbli As Boolean, ByVal side As Byte, Optional ByRef opbli5 As Boolean = False)
+        Dim trim As SByte = 0
+        ' Lines of one stone or fewer score 0.
+        If carry > 1 Then
+            If x > lin And x > fap Then
+                If x - fap = 1 And Not bli Then
+                    trim = trim - 4 * (carry - 1)
+                    If carry >= 3 Then
+                        trim = trim - 22
+                        ' opbli5 is only ever set to True here, so the caller's value otherwise
+                        ' carries over.
+                        If (MC = 0 And side = 2) Or (MC = -1 And side = 1) Then
+                            opbli5 = True
+                        End If
+                    End If
+                Else
+                    If Not bli Then
+                        If carry = 2 Then
+                            ' For example, carry 2 with x three past fap scores 12, and carry 3
+                            ' scores 24. Another 20 is added if blo3 is set with MC 0.
+                            trim = trim + 4 * (x - fap)
+                        ElseIf carry = 3 Then
+                            trim = trim + 8 * (x - fap)
+                        Else
+                            trim = trim + (x - fap)
+                        End If
+                    End If
+                    If MC = 0 And blo3 Then
+                        trim = trim + 20
+                    ElseIf MC = -1 And blo4 Then
+                        trim = trim + 20
+                    End If
+                End If
+            ElseIf x > lin And x < fap And carry = 2 Then
+                trim = trim - 6
+            ElseIf x > lin And x < fap And (carry >= 3) Then
+                If (MC = 0 And side = 2) Or (MC = -1 And side = 1) Then
+                    opbli5 = True
+                End If
+                If bli And Not mbli Then
+                    trim = trim - 9
+                ElseIf Not bli And Not mbli Then
+                    If side = 1 And MC = 0 Or (side = 2 And MC = -1) Then
+                        trim = trim - 100
+                    Else
+                        trim = trim - 65
+                    End If
+                End If
+            Else
+                If lin - x = 1 And Not bli Then
+                    trim = trim - 4 * (carry - 1)
+                    If carry >= 3 Then
+                        trim = trim - 22
+                        If (MC = 0 And side = 2) Or (MC = -1 And side = 1) Then
+                            opbli5 = True
+                        End If
+                    End If
+                Else
+                    If Not bli Then
+                        If carry = 2 Then
+                            trim = trim + 4 * (lin - x)
+                        ElseIf carry = 3 Then
+                            trim = trim + 8 * (lin - x)
+                        Else
+                            trim = trim + (lin - x)
+                        End If
+                    End If
+                    If MC = 0 And blo3 Then
+                        trim = trim + 20
+                    ElseIf MC = -1 And blo4 Then
+                        trim = trim + 20
+                    End If
+                End If
+            End If
+        Else
+            trim = trim + 0
+        End If
+        Return trim
+    End Function
+    Public Function rule2(ByRef opcarry As SByte, ByVal mycarry As SByte, ByVal lin As SByte, ByVal gap As SByte, ByVal x As SByte, ByRef trim As SByte, ByRef dend As Boolean)
+        ' Each test below that finds a span under 5 zeroes opcarry and subtracts 10. The spans are
+        ' lin to gap, 0 to lin, and gap to 14. All three can stack, for -30.
+        If x > lin And x < gap Then
+            If gap - lin < 5 Then
+                opcarry = 0
+                trim = trim - 10
+                dend = True
+            End If
+        End If
+        ' A lin of -1 skips this test, and a gap of 0 skips the next.
+        If lin <> -1 Then
+            If x >= 0 And x < lin Then
+                If lin - 0 < 5 Then
+                    opcarry = 0
+                    trim = trim - 10
+                    dend = True
+                End If
+            End If
+        End If
+        If gap <> 0 Then
+            If x <= 14 And x > gap Then
+                If 14 - gap < 5 Then
+                    opcarry = 0
+                    trim = trim - 10
+                    dend = True
+                End If
+            End If
+        End If
+        Return opcarry
+    End Function
+    ''' <summary>
+    ''' mytrim and optrim are SByte, so a total outside -128..127 throws OverflowException.
+    ''' </summary>
+    Private Sub benefit1(ByVal mycarry As SByte, ByVal opcarry As SByte, ByRef mytrim As SByte, ByRef optrim As SByte, ByVal bli0 As Boolean, ByVal bli1 As Boolean, ByVal bli2 As Boolean, ByVal oli0 As Boolean, ByVal oli1 As Boolean, ByVal oli2 As Boolean, ByVal opbli5 As Boolean)
+        ' Every bonus here goes to both totals except the final +33. For example, opcarry 3 with
+        ' mycarry 2 gives 1 + 7 + 10 = 18 to each.
+        If opcarry >= 2 And mycarry >= 1 Then
+            mytrim = mytrim + 1
+            optrim = optrim + 1
+        End If
+        If opcarry >= 2 And mycarry >= 2 Then
+            mytrim = mytrim + 7
+            optrim = optrim + 7
+        End If
+        If opcarry >= 3 And mycarry >= 2 Then
+            mytrim = mytrim + 10
+            optrim = optrim + 10
+        End If
+        If oli0 And mycarry = 2 Then
+            mytrim = mytrim + 10
+            optrim = optrim + 10
+        End If
+        If oli1 And mycarry = 2 Then
+            mytrim = mytrim + 10
+            optrim = optrim + 10
+        End If
+        If oli2 And mycarry >= 2 Then
+            mytrim = mytrim - 10
+            optrim = optrim - 10
+        End If
+        If opcarry >= 2 And bli0 Then
+            mytrim = mytrim + 5
+            optrim = optrim + 5
+        End If
+        If opcarry >= 2 And bli1 Then
+            mytrim = mytrim + 5
+            optrim = optrim + 5
+        End If
+        If opcarry >= 2 And bli2 Then
+            mytrim = mytrim + 5
+            optrim = optrim + 5
+        End If
+        If opcarry = 3 And opbli5 Then
+            If mycarry <= 3 And mycarry > 0 Then
+                mytrim = mytrim + 33
+            End If
+        End If
+    End Sub
+    Private Sub locarray() '陣列
+        For row As Integer = 0 To 14
+            For col As Integer = 0 To 14
+                ' This uses the same 31 px step as PP, so cell 14 lands at 439.
+                arr(col, row).X1 = 5 + col * 31
+                arr(col, row).Y1 = 5 + row * 31
+                arr(col, row).Z1 = 0
+            Next
+        Next
+        ' Each new game starts with black to move.
+        count = False
+    End Sub
+    Private Sub complete()
+        For row As Integer = 0 To 14
+            For col As Integer = 0 To 14
+                If arr(col, row).Z1 = 0 Then
+                    ' A value of 3 makes PP refuse every remaining cell, and reset never draws it.
+                    arr(col, row).Z1 = 3
+                End If
+            Next
+        Next
+    End Sub
+    Private Sub reset()
+        ' Redraws every stone in arr every 100 ms on the background thread, over the board image.
+        While Label1.Text <> "Black Win" Or Label1.Text <> "White Win"
+            Threading.Thread.Sleep(100)
+            For row As Integer = 0 To 14
+                For col As Integer = 0 To 14
+                    If arr(col, row).Z1 = 1 Then
+                        g.DrawImage(black, arr(col, row).X1, arr(col, row).Y1) '黑白變換
+                    ElseIf arr(col, row).Z1 = 2 Then
+                        g.DrawImage(white, arr(col, row).X1, arr(col, row).Y1)
+                    End If
+                Next
+            Next
+        End While
+    End Sub
+    Private Sub 結束ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 結束ToolStripMenuItem.Click
+        End
+    End Sub
+
+    Private Sub 玩家對戰ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 玩家對戰ToolStripMenuItem.Click
+        i = 0
+        暫停ToolStripMenuItem.Enabled = False
+        悔棋ToolStripMenuItem.Enabled = True
+        繼續ToolStripMenuItem.Enabled = True
+        Label1.Text = ""
+        done = False
+        PictureBox1.Image = Image.FromFile("棋盤.png")
+        locarray()
+        sel = True
+    End Sub
+
+    Private Sub PictureBox1_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseClick
+        ' Any other label text, such as the start-up "Gobang", drops the click.
+        If Label1.Text = "" Or Label1.Text = "You Play Black" Or Label1.Text = "You Play White" Then
+            ' col takes the Y coordinate and row the X. PP turns col into py and row into px,
+            ' matching arr(px, py).
+            pos(i).col = e.Y
+            pos(i).row = e.X
+            PP(pos(i).col, pos(i).row)
+        Else
+            Exit Sub
+        End If
+    End Sub
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' g must exist before the thread starts, since reset draws with it.
+        g = PictureBox1.CreateGraphics() '產生gQ
+        ' Seeds Rnd so the colour chosen in 人機對戰 differs between runs.
+        Randomize() '隨機
+        TwoThread = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf reset))
+        TwoThread.IsBackground = True
+        TwoThread.Start()
+        Text = "For Anna" '表單題目
+        Label1.Text = "Gobang" '表單標籤
+    End Sub
+    Private Sub 人機對戰ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 人機對戰ToolStripMenuItem.Click
+        i = 0
+        暫停ToolStripMenuItem.Enabled = True
+        悔棋ToolStripMenuItem.Enabled = False
+        繼續ToolStripMenuItem.Enabled = False
+        Dim X As Single = Rnd() '取亂數
+        PictureBox1.Image = Image.FromFile("Board.png") '確定圖片
+        locarray()
+        sel = False
+        done = False
+        ' Black moves first, so when the player is white the computer plays at once.
+        If X < 0.5 Then
+            MC = 1
+            CM = 0
+            Label1.Text = "You Play Black"
+        Else
+            Label1.Text = "You Play White"
+            MC = 0
+            CM = 1
+            PM()
+        End If
+    End Sub
+    Private Sub 載入棋譜ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 載入棋譜ToolStripMenuItem.Click
+        If i > 0 Then
+            ' This is the same flip as in PP: the first click shows the move numbers and the next
+            ' removes them.
+            b = b + 1
+            If b Then
+                人機對戰ToolStripMenuItem.Enabled = False
+                玩家對戰ToolStripMenuItem.Enabled = False
+                For cc As Integer = 0 To i - 1
+                    Dim ll As New Label
+                    ll.Text = cc + 1
+                    ll.ForeColor = Color.Red
+                    ll.AutoSize = True
+                    ' Label n marks the nth stone placed, at that cell's corner.
+                    ll.Location = New Point(arr(pos(cc).px, pos(cc).py).X1, arr(pos(cc).px, pos(cc).py).Y1)
+                    PictureBox1.Controls.Add(ll)
+                Next
+            Else
+                PictureBox1.Controls.Clear()
+                人機對戰ToolStripMenuItem.Enabled = True
+                玩家對戰ToolStripMenuItem.Enabled = True
+            End If
+        End If
+    End Sub
+    Private Sub 繼續ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 繼續ToolStripMenuItem.Click
+        If Label1.Text = "You Play Black" Or Label1.Text = "You Play White" Or Label1.Text = "White Win" Or Label1.Text = "Black Win" Then
+            悔棋ToolStripMenuItem.Enabled = False
+            繼續ToolStripMenuItem.Enabled = False
+            sel = False
+            暫停ToolStripMenuItem.Enabled = True
+            ' If it is already the computer's turn, it moves now; otherwise nothing would call PM
+            ' until a click.
+            If CBool(MC) = count Then
+                PM()
+            End If
+        Else
+            Exit Sub
+        End If
+    End Sub
+    Private Sub 暫停ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 暫停ToolStripMenuItem.Click
+        If Label1.Text = "You Play Black" Or Label1.Text = "You Play White" Or Label1.Text = "White Win" Or Label1.Text = "Black Win" Then
+            悔棋ToolStripMenuItem.Enabled = True
+            繼續ToolStripMenuItem.Enabled = True
+            ' Pausing only stops the computer's replies; clicks still place stones for either
+            ' colour.
+            sel = True
+            暫停ToolStripMenuItem.Enabled = False
+        Else
+            Exit Sub
+        End If
+    End Sub
+
+End Class
