@@ -38,6 +38,8 @@ Public Class Form1
     Dim g As Graphics '宣告全域
     Dim i As Byte
     Dim cc As SByte
+    ' The four lines through a crossing: across, down and both diagonals, as steps in (px, py).
+    Dim dx() As Integer = {0, 1, 1, 1}, dy() As Integer = {1, 0, 1, -1}
 
     Public Sub New()
         InitializeComponent()
@@ -101,6 +103,48 @@ Public Class Form1
             End If
         End If
     End Sub
+
+    Private Sub judge() '判斷勝負
+        Dim side As Byte = arr(pos(i - 1).px, pos(i - 1).py).Z1
+        If five(pos(i - 1).px, pos(i - 1).py, side) Then
+            If side = 1 Then
+                Label1.Text = "Black Win"
+            Else
+                Label1.Text = "White Win"
+            End If
+            complete()
+            done = True
+        End If
+    End Sub
+    ''' <summary>
+    ''' True when a stone of side at (px, py) stands, or would stand, in five or more of side's in a
+    ''' row.
+    ''' </summary>
+    Private Function five(ByVal px As Integer, ByVal py As Integer, ByVal side As Byte) As Boolean
+        Dim n0 As SByte, n1 As SByte
+        For d As Integer = 0 To 3
+            walk(px, py, -dx(d), -dy(d), side, n0)
+            walk(px, py, dx(d), dy(d), side, n1)
+            If n0 + n1 >= 4 Then Return True
+        Next
+        Return False
+    End Function
+    ''' <summary>
+    ''' Steps from (px, py) along (sx, sy): n counts side's stones next to it, and the walk goes on
+    ''' over empty crossings and side's stones. Returns the step of the first crossing that is
+    ''' neither: the other colour's, or off the board.
+    ''' </summary>
+    Private Function walk(ByVal px As Integer, ByVal py As Integer, ByVal sx As Integer, ByVal sy As Integer, ByVal side As Byte, ByRef n As SByte) As SByte
+        Dim j As SByte = 1
+        n = 0
+        While px + j * sx >= 0 And px + j * sx <= 14 And py + j * sy >= 0 And py + j * sy <= 14
+            Dim z As Byte = arr(px + j * sx, py + j * sy).Z1
+            If z <> 0 And z <> side Then Exit While
+            If z = side And n = j - 1 Then n += 1
+            j += 1
+        End While
+        Return j
+    End Function
 
     Public Function rule1(ByVal carry As SByte, ByVal lin As SByte, ByVal fap As SByte, ByVal x As SByte, ByVal blo3 As Boolean, ByVal blo4 As Boolean, ByVal bli As Boolean, ByVal mbli As Boolean, ByVal side As Byte, Optional ByRef opbli5 As Boolean = False)
         Dim trim As SByte = 0
