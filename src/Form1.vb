@@ -453,5 +453,15 @@ Public Class Form1
             Exit Sub
         End If
     End Sub
+    Private Sub 悔棋ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If i > 0 Then
+            i -= 1
+            arr(pos(i).px, pos(i).py).Z1 = 0
+            count = count + 1
+            ReDim Preserve pos(i)
+            ' reset only draws stones over the board, so the board is painted again without this one.
+            PictureBox1.Refresh()
+        End If
+    End Sub
 
 End Class
