@@ -304,6 +304,66 @@ Public Class Form1
             End If
         End If
     End Sub
+    ''' <summary>
+    ''' One side's trim on line d through the empty crossing (px, py). carry counts that side's
+    ''' stones next to it on either hand, lin to fap is their span, and ends counts how many of the
+    ''' run's far ends are blocked. rule2 kills a run without room for five, and rule1 scores it.
+    ''' </summary>
+    Private Function trimOf(ByVal px As Integer, ByVal py As Integer, ByVal d As Integer, ByVal side As Byte, ByRef carry As SByte, ByRef ends As Integer, ByRef opbli5 As Boolean) As SByte
+        ' x is the crossing's place along the line: its column across, else its row.
+        Dim x As SByte = If(d = 0, py, px), n0 As SByte, n1 As SByte, trim As SByte = 0
+        Dim lo As SByte = walk(px, py, -dx(d), -dy(d), side, n0)
+        Dim hi As SByte = walk(px, py, dx(d), dy(d), side, n1)
+        carry = n0 + n1
+        ends = 0
+        If n0 > 0 And lo = n0 + 1 Then ends += 1
+        If n1 > 0 And hi = n1 + 1 Then ends += 1
+        Dim lin As SByte = x - n0, fap As SByte = x + n1
+        If n0 = 0 Then lin = x + 1
+        If n1 = 0 Then fap = x - 1
+        If carry > 1 Then rule2(carry, 0, x - lo, x + hi, x, trim, False)
+        Return trim + rule1(carry, lin, fap, x, carry = 3 And ends > 0, carry >= 4 And ends > 0, ends > 0, ends = 2, side, opbli5)
+    End Function
+    ''' <summary>
+    ''' The computer's move. Each empty crossing totals the trims of the computer's runs (sorce1)
+    ''' and the player's (sorce2) on its four lines; the lowest total is the best, and of equal
+    ''' ones the nearest to the last stone. A five of the computer's comes first, then stopping
+    ''' one of the player's. The stone goes down through PP, as a click's would.
+    ''' </summary>
+    Private Sub PM() '電腦下棋
+        Dim rx As Integer = 7, ry As Integer = 7, best As Integer = Integer.MaxValue, bx As Integer = -1, by As Integer
+        If i > 0 Then
+            rx = pos(i - 1).px
+            ry = pos(i - 1).py
+        End If
+        For px As Integer = 0 To 14
+            For py As Integer = 0 To 14
+                If arr(px, py).Z1 = 0 Then
+                    Dim sc As New estimate
+                    For d As Integer = 0 To 3
+                        Dim mycarry As SByte, opcarry As SByte, myends As Integer, opends As Integer, opbli5 As Boolean = False
+                        Dim mytrim As SByte = trimOf(px, py, d, MC + 1, mycarry, myends, opbli5)
+                        Dim optrim As SByte = trimOf(px, py, d, CM + 1, opcarry, opends, opbli5)
+                        benefit1(mycarry, opcarry, mytrim, optrim, mycarry > 0 And myends = 0, myends = 1, myends = 2, opcarry > 0 And opends = 0, opends = 1, opends = 2, opbli5)
+                        sc.sorce1 += mytrim
+                        sc.sorce2 += optrim
+                    Next
+                    Dim total As Integer = 64 * (sc.sorce1 + sc.sorce2) + Math.Abs(px - rx) + Math.Abs(py - ry)
+                    If five(px, py, MC + 1) Then
+                        total -= 2000000
+                    ElseIf five(px, py, CM + 1) Then
+                        total -= 1000000
+                    End If
+                    If total < best Then
+                        best = total
+                        bx = px
+                        by = py
+                    End If
+                End If
+            Next
+        Next
+        If bx >= 0 Then PP(19 + 31 * by, 19 + 31 * bx)
+    End Sub
     Private Sub locarray() '陣列
         For row As Integer = 0 To 14
             For col As Integer = 0 To 14
