@@ -157,7 +157,7 @@ Public Class Form1
                         trim = trim - 22
                         ' opbli5 is only ever set to True here, so the caller's value otherwise
                         ' carries over.
-                        If (MC = 0 And side = 2) Or (MC = -1 And side = 1) Then
+                        If (MC = 0 And side = 2) Or (MC = 1 And side = 1) Then
                             opbli5 = True
                         End If
                     End If
@@ -175,20 +175,20 @@ Public Class Form1
                     End If
                     If MC = 0 And blo3 Then
                         trim = trim + 20
-                    ElseIf MC = -1 And blo4 Then
+                    ElseIf MC = 1 And blo4 Then
                         trim = trim + 20
                     End If
                 End If
             ElseIf x > lin And x < fap And carry = 2 Then
                 trim = trim - 6
             ElseIf x > lin And x < fap And (carry >= 3) Then
-                If (MC = 0 And side = 2) Or (MC = -1 And side = 1) Then
+                If (MC = 0 And side = 2) Or (MC = 1 And side = 1) Then
                     opbli5 = True
                 End If
                 If bli And Not mbli Then
                     trim = trim - 9
                 ElseIf Not bli And Not mbli Then
-                    If side = 1 And MC = 0 Or (side = 2 And MC = -1) Then
+                    If side = 1 And MC = 0 Or (side = 2 And MC = 1) Then
                         trim = trim - 100
                     Else
                         trim = trim - 65
@@ -199,7 +199,7 @@ Public Class Form1
                     trim = trim - 4 * (carry - 1)
                     If carry >= 3 Then
                         trim = trim - 22
-                        If (MC = 0 And side = 2) Or (MC = -1 And side = 1) Then
+                        If (MC = 0 And side = 2) Or (MC = 1 And side = 1) Then
                             opbli5 = True
                         End If
                     End If
@@ -215,7 +215,7 @@ Public Class Form1
                     End If
                     If MC = 0 And blo3 Then
                         trim = trim + 20
-                    ElseIf MC = -1 And blo4 Then
+                    ElseIf MC = 1 And blo4 Then
                         trim = trim + 20
                     End If
                 End If

@@ -91,6 +91,11 @@ Public Class Form1Tests
             Assert.True(Z(f, 4, 10) = pc Or Z(f, 8, 10) = pc)
             pc = Paused(f, 2, 3, 2, 2, 2, 4, 12, 0, 2, 5, 12, 14, 2, 6)
             Assert.Equal(pc, Z(f, 2, 7))
+            ' As white, it makes its own split three an open four before it stops the player's.
+            Do
+                pc = Paused(f, 3, 9, 3, 5, 4, 9, 4, 5, 6, 9, 6, 5, 14, 14)
+            Loop Until pc = 2
+            Assert.Equal(2, Z(f, 5, 5))
             ' The computer's own four makes five.
             pc = Paused(f, 0, 0, 10, 3, 0, 14, 10, 4, 14, 0, 10, 5, 14, 14, 10, 6, 0, 7)
             Assert.Equal(If(pc = 1, "Black Win", "White Win"), f.Label1.Text)
