@@ -412,6 +412,7 @@ Public Class Form1
         繼續ToolStripMenuItem.Enabled = True
         Label1.Text = ""
         done = False
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile("棋盤.png")
         locarray()
         sel = True
@@ -446,6 +447,7 @@ Public Class Form1
         悔棋ToolStripMenuItem.Enabled = False
         繼續ToolStripMenuItem.Enabled = False
         Dim X As Single = Rnd() '取亂數
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Image.FromFile("Board.png") '確定圖片
         locarray()
         sel = False
@@ -480,6 +482,9 @@ Public Class Form1
                     PictureBox1.Controls.Add(ll)
                 Next
             Else
+                For cc As Integer = PictureBox1.Controls.Count - 1 To 0 Step -1
+                    PictureBox1.Controls(cc).Dispose()
+                Next
                 PictureBox1.Controls.Clear()
                 人機對戰ToolStripMenuItem.Enabled = True
                 玩家對戰ToolStripMenuItem.Enabled = True
