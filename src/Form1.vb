@@ -1,6 +1,6 @@
 Public Class Form1
     Public TwoThread As System.Threading.Thread
-    Dim count As Boolean '布林值，判斷時間
+    Dim whiteToMove As Boolean '布林值，判斷時間
     Dim sel As Boolean '判斷模式
     Dim done As Boolean '判斷模式
     Dim b As Boolean '判斷模式
@@ -76,7 +76,7 @@ Public Class Form1
             ' A click up to 10 px before the first line leaves a negative remainder with index 0,
             ' which Math.Abs still accepts.
             If Math.Abs(col) <= 10 And Math.Abs(row) <= 10 Then '如果誤差小於10
-                If Not count Then '是否計時
+                If Not whiteToMove Then '是否計時
                     arr(px, py).Z1 = 1
                     pos(i).px = px
                     pos(i).py = py
@@ -87,7 +87,7 @@ Public Class Form1
                 End If
                 ' Adding 1 flips the Boolean: False (0) becomes True, and True (-1) becomes 0,
                 ' which is False. So stones alternate black (1) and white (2).
-                count = count + 1 '直接用布林值判斷時間，大大節省記憶體
+                whiteToMove = whiteToMove + 1 '直接用布林值判斷時間，大大節省記憶體
                 i += 1
                 judge()
                 ' Grows pos so slot i exists before the next click writes col and row into it.
@@ -95,9 +95,9 @@ Public Class Form1
             End If
             If Not done Then
                 ' This runs only in computer mode and not while paused. With MC 1 (player black),
-                ' the computer moves when count is True, which is white's turn. With MC 0, it
-                ' moves on black's turn. This also runs after a click that placed no stone.
-                If Not sel And CBool(MC) = count Then
+                ' the computer moves when whiteToMove is True. With MC 0, it moves on black's turn.
+                ' This also runs after a click that placed no stone.
+                If Not sel And CBool(MC) = whiteToMove Then
                     PM()
                 End If
             End If
@@ -374,7 +374,7 @@ Public Class Form1
             Next
         Next
         ' Each new game starts with black to move.
-        count = False
+        whiteToMove = False
     End Sub
     Private Sub complete()
         For row As Integer = 0 To 14
@@ -499,7 +499,7 @@ Public Class Form1
             暫停ToolStripMenuItem.Enabled = True
             ' If it is already the computer's turn, it moves now; otherwise nothing would call PM
             ' until a click.
-            If CBool(MC) = count Then
+            If CBool(MC) = whiteToMove Then
                 PM()
             End If
         Else
@@ -522,7 +522,7 @@ Public Class Form1
         If i > 0 Then
             i -= 1
             arr(pos(i).px, pos(i).py).Z1 = 0
-            count = count + 1
+            whiteToMove = whiteToMove + 1
             ReDim Preserve pos(i)
             ' reset only draws stones over the board, so the board is painted again without this one.
             PictureBox1.Refresh()
