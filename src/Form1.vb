@@ -3,7 +3,7 @@ Public Class Form1
     Dim whiteToMove As Boolean '布林值，判斷時間
     Dim sel As Boolean '判斷模式
     Dim done As Boolean '判斷模式
-    Dim b As Boolean '判斷模式
+    Dim numbersShown As Boolean '判斷模式
     ''' <summary>
     ''' MC 1 means the player is black and the computer white; MC 0 is the reverse. CM holds the
     ''' opposite value.
@@ -468,8 +468,8 @@ Public Class Form1
         If i > 0 Then
             ' This is the same flip as in PP: the first click shows the move numbers and the next
             ' removes them.
-            b = b + 1
-            If b Then
+            numbersShown = numbersShown + 1
+            If numbersShown Then
                 人機對戰ToolStripMenuItem.Enabled = False
                 玩家對戰ToolStripMenuItem.Enabled = False
                 For cc As Integer = 0 To i - 1
